@@ -296,6 +296,18 @@ public virtual extern void ExplorerViewSwitch();
 [System.Runtime.InteropServices.DispIdAttribute(61445)]
 [System.Runtime.InteropServices.TypeLibFuncAttribute(System.Runtime.InteropServices.TypeLibFuncFlags.FHidden)]
 public virtual extern void ExplorerBeforeViewSwitch([System.Runtime.InteropServices.MarshalAsAttribute(System.Runtime.InteropServices.UnmanagedType.BStr)] string bStrNewView, ref bool pVarCancel);
+
+/// <summary>
+/// Extern like the methods: adding or removing a handler goes to the provider that
+/// ViewCtlEvents_Event's ComEventInterface names, which advises the control's connection point.
+/// </summary>
+public virtual extern event OLXLib.ViewCtlEvents_BeforeViewSwitchEventHandler BeforeViewSwitch;
+
+public virtual extern event OLXLib.ViewCtlEvents_ViewSwitchEventHandler ViewSwitch;
+
+public virtual extern event OLXLib.ViewCtlEvents_ActivateEventHandler Activate;
+
+public virtual extern event OLXLib.ViewCtlEvents_SelectionChangeEventHandler SelectionChange;
 }
 
 /// <summary>
@@ -340,28 +352,24 @@ void SelectionChange();
 /// Cancel, must match the ViewCtlEvents method exactly, or the handler cannot be bound. ComVisible
 /// false keeps it out of anything exported to COM.
 /// </summary>
-[System.Runtime.InteropServices.TypeLibTypeAttribute(System.Runtime.InteropServices.TypeLibTypeFlags.FHidden)]
 [System.Runtime.InteropServices.ComVisibleAttribute(false)]
 public delegate void ViewCtlEvents_BeforeViewSwitchEventHandler([System.Runtime.InteropServices.InAttribute()] [System.Runtime.InteropServices.MarshalAsAttribute(System.Runtime.InteropServices.UnmanagedType.BStr)] string newView, [System.Runtime.InteropServices.InAttribute()] ref bool Cancel);
 
 /// <summary>
 /// Delegate for ViewSwitch. It must stay parameterless to match DispId 5.
 /// </summary>
-[System.Runtime.InteropServices.TypeLibTypeAttribute(System.Runtime.InteropServices.TypeLibTypeFlags.FHidden)]
 [System.Runtime.InteropServices.ComVisibleAttribute(false)]
 public delegate void ViewCtlEvents_ViewSwitchEventHandler();
 
 /// <summary>
 /// Delegate for Activate. It must stay parameterless to match DispId 6.
 /// </summary>
-[System.Runtime.InteropServices.TypeLibTypeAttribute(System.Runtime.InteropServices.TypeLibTypeFlags.FHidden)]
 [System.Runtime.InteropServices.ComVisibleAttribute(false)]
 public delegate void ViewCtlEvents_ActivateEventHandler();
 
 /// <summary>
 /// Delegate for SelectionChange. It must stay parameterless to match DispId 7.
 /// </summary>
-[System.Runtime.InteropServices.TypeLibTypeAttribute(System.Runtime.InteropServices.TypeLibTypeFlags.FHidden)]
 [System.Runtime.InteropServices.ComVisibleAttribute(false)]
 public delegate void ViewCtlEvents_SelectionChangeEventHandler();
 }
