@@ -12,7 +12,7 @@ Public Class Form1
     Dim cContacts As Outlook.MAPIFolder
     Dim oItems As Outlook.Items
     Dim oCt As Outlook.ContactItem
-    Dim iCount As Int16
+    Dim iCount As Integer
 
     Public Sub New()
         MyBase.New()
@@ -103,7 +103,7 @@ Public Class Form1
         iCount = 0
         oCt = oItems.GetFirst
         Do While Not oCt Is Nothing
-            ' Being Int16, this count raises OverflowException past 32,767 items.
+            ' An Integer, so folders of more than 32,767 items are counted too.
             iCount = iCount + 1
             For Each selectedItem As String In lbContacts.SelectedItems
                 ' Contacts are matched by FullName, so contacts sharing a name all save to the
