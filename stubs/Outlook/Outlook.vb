@@ -2,6 +2,7 @@
 ' the members it calls. The stores, their folders and the contacts are read from the plain text
 ' file that the OUTLOOK_DATA environment variable names, one tab-separated entry a line:
 '   store <name>    folder <name> <OlItemType value>    contact <full name>
+' Lines of another kind are skipped.
 ' Each folder belongs to the store above it and each contact to the folder above it.
 
 Public Enum OlItemType
