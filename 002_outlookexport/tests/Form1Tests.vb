@@ -12,6 +12,7 @@ Public Class Form1Tests
     Public Sub New()
         Directory.CreateDirectory(exported)
         Dim data As String = Path.Combine(work, "outlook.txt")
+        ' "Big" holds 32,768 contacts with no name, one more than an Int16 counts.
         File.WriteAllLines(data, {"store" & vbTab & "Mailbox", "folder" & vbTab & "Contacts" & vbTab & "2",
             "contact" & vbTab & "Carl Ray", "contact" & vbTab, "contact" & vbTab & "Ann ""Nan"" O'Neil", "contact" & vbTab & "Bob Stone",
             "folder" & vbTab & "Inbox" & vbTab & "0", "folder" & vbTab & "Friends" & vbTab & "2", "contact" & vbTab & "Dan Fox",
