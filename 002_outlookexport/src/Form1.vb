@@ -11,7 +11,8 @@ Public Class Form1
     Private objNameSpace As Outlook.NameSpace
     Dim cContacts As Outlook.MAPIFolder
     Dim oItems As Outlook.Items
-    Dim oCt As Outlook.ContactItem
+    ' An Object, as a contacts folder may hold distribution lists as well as contacts.
+    Dim oCt As Object
     Dim iCount As Integer
 
     Public Sub New()
@@ -78,7 +79,9 @@ Public Class Form1
     End Sub
     Private Sub exportToVCF()
         Dim formList As ArrayList = New ArrayList
-        Dim sSplit() As String, x As Integer
+        Dim sSplit() As String, x As Integer, sName As String
+        ' How many contacts of each file name this export has saved.
+        Dim saved As New Hashtable
 
         Dim myFolder As New myFolder
         ' Controls stay disabled so the folder and the selection cannot change while items are
@@ -106,11 +109,14 @@ Public Class Form1
             ' An Integer, so folders of more than 32,767 items are counted too.
             iCount = iCount + 1
             For Each selectedItem As String In lbContacts.SelectedItems
-                ' Contacts are matched by FullName, so contacts sharing a name all save to the
-                ' same file name.
-                If oCt.FullName = Convert.ToString(selectedItem) Then
-                    ' Only apostrophes and double quotes are removed from the file name.
-                    oCt.SaveAs(exPath.Text.Trim & "\" & oCt.FullName.Replace("'", "").Replace("""", "") & ".vcf", Outlook.OlSaveAsType.olVCard)
+                ' Contacts are matched by FullName, so all contacts sharing a selected name are saved.
+                If TypeOf oCt Is Outlook.ContactItem AndAlso oCt.FullName = Convert.ToString(selectedItem) Then
+                    ' Apostrophes, double quotes and characters that file names can't hold are removed.
+                    sName = String.Join("", Convert.ToString(oCt.FullName).Replace("'", "").Replace("""", "").Split(System.IO.Path.GetInvalidFileNameChars()))
+                    ' A later contact of the same name gets a number, so it doesn't overwrite the first.
+                    saved(sName) = saved(sName) + 1
+                    oCt.SaveAs(exPath.Text.Trim & "\" & sName & If(saved(sName) > 1, " (" & saved(sName) & ")", "") & ".vcf", Outlook.OlSaveAsType.olVCard)
+                    Exit For
                 End If
             Next
             oCt = oItems.GetNext
@@ -152,6 +158,8 @@ Public Class Form1
                 formList.Add(structFolder)
             End If
         Next
+        ' Cleared here too, as a store with no contacts folder lists no contacts.
+        Me.lbContacts.Items.Clear()
         With cbFolder2
             .ValueMember = "getvalue"
             .DisplayMember = "getName"
@@ -163,6 +171,8 @@ Public Class Form1
         Dim sSplit() As String
         Dim myFolder As New myFolder
         myFolder = cbFolder2.SelectedItem
+        ' Nothing is selected when the store has no contacts folder.
+        If cbFolder2.SelectedItem Is Nothing Then Exit Sub
 
         objNameSpace = objOutlook.GetNamespace("MAPI")
         sSplit = Convert.ToString(myFolder.getvalue).Split("-".ToCharArray(), 2)
@@ -176,8 +186,9 @@ Public Class Form1
         Me.lbContacts.Items.Clear()
         Do While Not oCt Is Nothing
             iCount = iCount + 1
-            ' Contacts without a FullName are not listed and so can never be exported.
-            If oCt.FullName <> "" Then
+            ' Contacts without a FullName, and items that are not contacts, are not listed and so can
+            ' never be exported.
+            If TypeOf oCt Is Outlook.ContactItem AndAlso oCt.FullName <> "" Then
                 Me.lbContacts.Items.Add(oCt.FullName)
             End If
             oCt = oItems.GetNext

@@ -12,10 +12,13 @@ Public Class Form1Tests
     Public Sub New()
         Directory.CreateDirectory(exported)
         Dim data As String = Path.Combine(work, "outlook.txt")
-        ' "Big" holds 32,768 contacts with no name, one more than an Int16 counts.
+        ' "Contacts" holds a distribution list too, "Public" no contacts folder, and "Big" 32,768
+        ' contacts with no name, one more than an Int16 counts.
         File.WriteAllLines(data, {"store" & vbTab & "Mailbox", "folder" & vbTab & "Contacts" & vbTab & "2",
-            "contact" & vbTab & "Carl Ray", "contact" & vbTab, "contact" & vbTab & "Ann ""Nan"" O'Neil", "contact" & vbTab & "Bob Stone",
+            "contact" & vbTab & "Carl Ray", "contact" & vbTab, "distlist" & vbTab & "Team", "contact" & vbTab & "Ann ""Nan"" O'Neil",
+            "contact" & vbTab & "Bob Stone", "contact" & vbTab & "Acme Sales/Support",
             "folder" & vbTab & "Inbox" & vbTab & "0", "folder" & vbTab & "Friends" & vbTab & "2", "contact" & vbTab & "Dan Fox",
+            "store" & vbTab & "Public", "folder" & vbTab & "Tasks" & vbTab & "0",
             "store" & vbTab & "Archive", "folder" & vbTab & "Old" & vbTab & "2", "contact" & vbTab & "Eve Hale", "folder" & vbTab & "Big" & vbTab & "2"}.
             Concat(Enumerable.Repeat("contact" & vbTab, 32768)))
         Environment.SetEnvironmentVariable("OUTLOOK_DATA", data)
@@ -55,26 +58,29 @@ Public Class Form1Tests
     <Fact>
     Public Sub StartListsTheStores()
         Assert.Equal("Export From Outlook Contacts", form.Text)
-        Assert.Equal({"Mailbox", "Archive"}, Names(form.cbFolder, form.cbFolder.Items))
+        Assert.Equal({"Mailbox", "Public", "Archive"}, Names(form.cbFolder, form.cbFolder.Items))
     End Sub
 
     <Fact>
     Public Sub PickingAStoreListsOnlyItsContactsFolders()
         Assert.Equal({"Contacts", "Friends"}, Names(form.cbFolder2, form.cbFolder2.Items))
-        form.cbFolder.SelectedIndex = 1
+        form.cbFolder.SelectedIndex = 2
         Assert.Equal({"Old", "Big"}, Names(form.cbFolder2, form.cbFolder2.Items))
+        form.cbFolder.SelectedIndex = 1
+        Assert.Empty(form.cbFolder2.Items)
+        Assert.Empty(form.lbContacts.Items)
     End Sub
 
     <Fact>
     Public Sub PickingAFolderListsItsContactsThatHaveANameSorted()
-        Assert.Equal({"Ann ""Nan"" O'Neil", "Bob Stone", "Carl Ray"}, Names(form.lbContacts, form.lbContacts.Items))
+        Assert.Equal({"Acme Sales/Support", "Ann ""Nan"" O'Neil", "Bob Stone", "Carl Ray"}, Names(form.lbContacts, form.lbContacts.Items))
         form.cbFolder2.SelectedIndex = 1
         Assert.Equal({"Dan Fox"}, Names(form.lbContacts, form.lbContacts.Items))
     End Sub
 
     <Fact>
     Public Sub AFolderOfMoreThan32767ItemsIsCounted()
-        form.cbFolder.SelectedIndex = 1
+        form.cbFolder.SelectedIndex = 2
         form.cbFolder2.SelectedIndex = 1
         Assert.Empty(form.lbContacts.Items)
     End Sub
@@ -82,7 +88,8 @@ Public Class Form1Tests
     <Fact>
     Public Sub ExportSavesTheSelectedContactsAsVCards()
         form.lbContacts.SetSelected(0, True)
-        form.lbContacts.SetSelected(2, True)
+        form.lbContacts.SetSelected(1, True)
+        form.lbContacts.SetSelected(3, True)
         form.exPath.Text = exported & " "
         ' A modal dialog disables Form1 as a whole, so the button's own state is read.
         Dim ownState = GetType(Control).GetField("is_enabled", Reflection.BindingFlags.NonPublic Or Reflection.BindingFlags.Instance)
@@ -90,7 +97,7 @@ Public Class Form1Tests
         Assert.Equal({"Contacts Export Finished"}, Closing(AddressOf form.Export.PerformClick, Sub(dialog) enabledWhileShown = ownState.GetValue(form.Export)))
         Assert.False(enabledWhileShown)
         Assert.True(form.Export.Enabled And form.lbContacts.Enabled And form.exFolder.Enabled)
-        Assert.Equal({"Ann Nan ONeil.vcf", "Carl Ray.vcf"}, Directory.GetFiles(exported).Select(AddressOf Path.GetFileName).OrderBy(Function(n) n).ToArray())
+        Assert.Equal({"Acme SalesSupport.vcf", "Ann Nan ONeil.vcf", "Carl Ray.vcf"}, Directory.GetFiles(exported).Select(AddressOf Path.GetFileName).OrderBy(Function(n) n).ToArray())
         Dim card As String = File.ReadAllText(Path.Combine(exported, "Carl Ray.vcf"))
         Assert.StartsWith("BEGIN:VCARD", card)
         Assert.Contains("FN:Carl Ray", card)

@@ -1,9 +1,10 @@
 ' Stands in for Outlook, the host program that this machine lacks: it gives outlookexport's Form1
 ' the members it calls. The stores, their folders and the contacts are read from the plain text
 ' file that the OUTLOOK_DATA environment variable names, one tab-separated entry a line:
-'   store <name>    folder <name> <OlItemType value>    contact <full name>
+'   store <name>    folder <name> <OlItemType value>    contact <full name>    distlist <name>
 ' Lines of another kind are skipped.
-' Each folder belongs to the store above it and each contact to the folder above it.
+' Each folder belongs to the store above it and each contact or distribution list to the folder
+' above it.
 
 Public Enum OlItemType
     olMailItem = 0
@@ -38,6 +39,8 @@ Public Class [NameSpace]
                     folder = Add(store.Folders, New MAPIFolder(fields(1), CType(fields(2), OlItemType), Hex(byID.Count + 1), store.StoreID))
                 Case "contact"
                     folder.Items.List.Add(New ContactItem(fields(1)))
+                Case "distlist"
+                    folder.Items.List.Add(New DistListItem)
             End Select
         Next
     End Sub
@@ -89,19 +92,24 @@ End Class
 
 Public Class Items
 
-    Friend ReadOnly List As New List(Of ContactItem)
+    ' Contacts and distribution lists, as Outlook's items are of more than one kind.
+    Friend ReadOnly List As New List(Of Object)
     Private position As Integer
 
-    Public Function GetFirst() As ContactItem
+    Public Function GetFirst() As Object
         position = 0
         Return GetNext()
     End Function
 
     ' Nothing past the last item.
-    Public Function GetNext() As ContactItem
+    Public Function GetNext() As Object
         position += 1
         Return If(position <= List.Count, List(position - 1), Nothing)
     End Function
+End Class
+
+' A distribution list; the program calls none of its members.
+Public Class DistListItem
 End Class
 
 Public Class ContactItem
