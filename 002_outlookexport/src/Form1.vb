@@ -98,7 +98,7 @@ Public Class Form1
         objNameSpace = objOutlook.GetNamespace("MAPI")
         ' The limit of 2 splits at the first hyphen only, so "00AB-00CD-EF" gives "00AB" and
         ' "00CD-EF".
-        sSplit = Convert.ToString(myFolder.getvalue).Split("-".ToCharArray(), 2)
+        sSplit = myFolder.getvalue.Split("-".ToCharArray(), 2)
 
         cContacts = objNameSpace.GetFolderFromID(sSplit(0), sSplit(1))
 
@@ -110,7 +110,7 @@ Public Class Form1
             iCount = iCount + 1
             For Each selectedItem As String In lbContacts.SelectedItems
                 ' Contacts are matched by FullName, so all contacts sharing a selected name are saved.
-                If TypeOf oCt Is Outlook.ContactItem AndAlso oCt.FullName = Convert.ToString(selectedItem) Then
+                If TypeOf oCt Is Outlook.ContactItem AndAlso oCt.FullName = selectedItem Then
                     ' Apostrophes, double quotes and characters that file names can't hold are removed.
                     sName = String.Join("", Convert.ToString(oCt.FullName).Replace("'", "").Replace("""", "").Split(System.IO.Path.GetInvalidFileNameChars()))
                     ' A later contact of the same name gets a number, so it doesn't overwrite the first.
@@ -144,7 +144,7 @@ Public Class Form1
         Dim cOverview As Outlook.MAPIFolder
 
         objNameSpace = objOutlook.GetNamespace("MAPI")
-        sSplit = Convert.ToString(myFolder.getvalue).Split("-".ToCharArray(), 2)
+        sSplit = myFolder.getvalue.Split("-".ToCharArray(), 2)
         cOverview = objNameSpace.GetFolderFromID(sSplit(0), sSplit(1))
 
         ' Only direct children of the store are checked, so nested contact folders are not listed.
@@ -175,7 +175,7 @@ Public Class Form1
         If cbFolder2.SelectedItem Is Nothing Then Exit Sub
 
         objNameSpace = objOutlook.GetNamespace("MAPI")
-        sSplit = Convert.ToString(myFolder.getvalue).Split("-".ToCharArray(), 2)
+        sSplit = myFolder.getvalue.Split("-".ToCharArray(), 2)
 
         cContacts = objNameSpace.GetFolderFromID(sSplit(0), sSplit(1))
 
