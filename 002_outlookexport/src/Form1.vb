@@ -78,8 +78,7 @@ Public Class Form1
 
     End Sub
     Private Sub exportToVCF()
-        Dim formList As ArrayList = New ArrayList
-        Dim sSplit() As String, x As Integer, sName As String
+        Dim sSplit() As String, sName As String
         ' How many contacts of each file name this export has saved.
         Dim saved As New Hashtable
 
@@ -167,7 +166,6 @@ Public Class Form1
         End With
     End Sub
     Private Sub cbFolder2_SelectedIndexChanged(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles cbFolder2.SelectedIndexChanged
-        Dim formList As ArrayList = New ArrayList
         Dim sSplit() As String
         Dim myFolder As New myFolder
         myFolder = cbFolder2.SelectedItem
