@@ -55,7 +55,7 @@ Public Class Form1
     Private Sub Form1_Load(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles MyBase.Load
         Dim x As Integer
 
-        Dim myTestList As ArrayList = New ArrayList
+        Dim storeList As ArrayList = New ArrayList
 
         objNameSpace = objOutlook.GetNamespace("MAPI")
 
@@ -67,13 +67,13 @@ Public Class Form1
                 ' Example: "00AB" & "-" & "00CD" gives "00AB-00CD".
                 .value = objNameSpace.Folders.Item(x).EntryID & "-" & objNameSpace.Folders.Item(x).StoreID
             End With
-            myTestList.Add(structFolder)
+            storeList.Add(structFolder)
         Next
 
         With cbFolder
             .ValueMember = "getvalue"
             .DisplayMember = "getName"
-            .DataSource = myTestList
+            .DataSource = storeList
         End With
 
     End Sub
